@@ -71,21 +71,23 @@ Public Class frm_teamTests
 
     <Fact> Public Sub Button2_ExistingTarget_IsBackedUpOnceAndMadeWritable()
         Dim Cible As String = Path.Combine(Path.GetTempPath(), "gpl_existant.ini")
+        Dim Contenu As String = "[ driver_1 ]" & vbCrLf & "team_number=9" & vbCrLf
+        Dim Fenetre As frm_team
         Using r As New Roster(), Reponses As New Repondeur(Cible)
-            Dim Fenetre As frm_team = r.Ouvrir()
-            File.WriteAllText(Cible, "[ driver_1 ]" & vbCrLf & "team_number=9" & vbCrLf)
+            Fenetre = r.Ouvrir()
+            File.WriteAllText(Cible, Contenu)
             File.SetAttributes(Cible, FileAttributes.ReadOnly)
             Fenetre.Button2.PerformClick()
-            Assert.Equal("[ driver_1 ]" & vbCrLf & "team_number=9" & vbCrLf, File.ReadAllText(Roster.Bak))
+            Assert.Equal(Contenu, File.ReadAllText(Roster.Bak))
             Assert.False(File.GetAttributes(Cible).HasFlag(FileAttributes.ReadOnly))
             Assert.Equal("0", New FichierINI(Cible).LireValeur("driver_1", "team_number"))
             Fenetre.Button2.PerformClick()
-            Assert.Equal("[ driver_1 ]" & vbCrLf & "team_number=9" & vbCrLf, File.ReadAllText(Roster.Bak))
+            Assert.Equal(Contenu, File.ReadAllText(Roster.Bak))
             Fenetre.Close()
         End Using
         File.SetAttributes(Cible, FileAttributes.ReadOnly)
-        Assert.True(New frm_team().EnleverLectureSeul(Cible))
-        Assert.False(New frm_team().EnleverLectureSeul(Cible))
+        Assert.True(Fenetre.EnleverLectureSeul(Cible))
+        Assert.False(Fenetre.EnleverLectureSeul(Cible))
         File.Delete(Cible)
     End Sub
 
