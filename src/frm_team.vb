@@ -5,7 +5,7 @@ Public Class frm_team
     Inherits System.Windows.Forms.Form
 
 #Region "Variables"
-    Private objRandom As New System.Random(CInt(lTime))
+    Private objRandom As New System.Random(CInt(lTime Mod Integer.MaxValue))
     Private p_lastEcurie As Long = -1
 #End Region
 

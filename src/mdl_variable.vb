@@ -7,7 +7,7 @@ Module mdl_variable
     ''' </summary>
     Public sChemin As String = Application.StartupPath & "\driver.ini"
     Public sCheminSortie As String = "c:\sierra\gpl\driver.ini"
-    Public objTemps As DateTime
+    Public objTemps As DateTime = TimeOfDay
     Public lTime As Long = CLng(objTemps.Ticks * Second(Now) * System.Math.Cos(Minute(Now) / 100))
 
 End Module
