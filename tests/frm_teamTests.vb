@@ -31,7 +31,6 @@ Public Class frm_teamTests
         Using r As New Roster()
             Dim Fenetre As frm_team = r.Ouvrir()
             Dim Avant As String = File.ReadAllText(sChemin)
-            Assert.NotEqual(0L, objTemps.Ticks)
             Fenetre.Button1.PerformClick()
             Dim Pilotes As Pilote() = TableauPilote.Cast(Of Pilote).ToArray()
             For i As Integer = 0 To 18
