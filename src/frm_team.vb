@@ -157,13 +157,13 @@ Public Class frm_team
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Dim sName As String
-        Dim bill As Long
-        Dim smart As Long
-        Dim waldo As Long
+        Dim brabham As Long
+        Dim brm As Long
+        Dim coventry As Long
         Dim eagle As Long
         Dim ferrari As Long
         Dim lotus As Long
-        Dim skinner As Long
+        Dim murasama As Long
         Dim ecurie As Long
         Dim index As Long
         Dim TeamOrder As Long
@@ -172,7 +172,7 @@ Public Class frm_team
 
         Dim MonPilote As Pilote
         Dim Position As String
-        ferrari = 0 : bill = 0 : smart = 0 : lotus = 0 : skinner = 0 : eagle = 0
+        ferrari = 0 : brabham = 0 : brm = 0 : lotus = 0 : murasama = 0 : eagle = 0
 
         If SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
             sName = SaveFileDialog1.FileName
@@ -201,14 +201,14 @@ Public Class frm_team
             ' team_order 1, 2 and 3.
             Select Case ecurie
                 Case 0 'brabham
-                    bill = bill + 1
-                    TeamOrder = bill
+                    brabham = brabham + 1
+                    TeamOrder = brabham
                 Case 1 'brm
-                    smart = smart + 1
-                    TeamOrder = smart
+                    brm = brm + 1
+                    TeamOrder = brm
                 Case 2 'coventry
-                    waldo = waldo + 1
-                    TeamOrder = waldo
+                    coventry = coventry + 1
+                    TeamOrder = coventry
                 Case 3 'eagle
                     eagle = eagle + 1
                     TeamOrder = eagle
@@ -219,8 +219,8 @@ Public Class frm_team
                     lotus = lotus + 1
                     TeamOrder = lotus
                 Case 6 'murasama
-                    skinner = skinner + 1
-                    TeamOrder = skinner
+                    murasama = murasama + 1
+                    TeamOrder = murasama
             End Select
             Position = " driver_" & index & " "
             ' Values keep a leading space and the section name keeps its padding, matching the
