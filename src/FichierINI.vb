@@ -23,7 +23,7 @@ Public Class FichierINI
         FichierExiste = System.IO.File.Exists(p_CheminFichierINI)
 
         If FichierExiste = False Then
-            MsgBox("Le fichier " & p_CheminFichierINI & " n'existe pas.", 16)
+            MsgBox("Le fichier " & p_CheminFichierINI & " n'existe pas.", MsgBoxStyle.Critical)
         Else
             ' The read buffer and default are set only when the file exists. A key missing from
             ' the file reads back as lpDefault.

@@ -121,7 +121,7 @@ Public Class frm_team
         Me.Show()
         Me.Refresh()
         If Not File.Exists(sChemin) Then
-            MsgBox("Le fichier de base driver.ini n'est pas présent dans le répertoire d'installation du logiciel.", 16)
+            MsgBox("Le fichier de base driver.ini n'est pas présent dans le répertoire d'installation du logiciel.", MsgBoxStyle.Critical)
             Me.Close()
             Exit Sub
         End If
@@ -187,7 +187,7 @@ Public Class frm_team
             Else
                 ' A new target starts as a copy of the startup roster, so keys not written here
                 ' still exist.
-                File.Copy(Application.StartupPath & "\driver.ini", sName, True)
+                File.Copy(sChemin, sName, True)
             End If
         Else
             MsgBox("Fichier non sauvegardé.")
@@ -229,6 +229,6 @@ Public Class frm_team
             myFile.EcrireValeur(Position, "team_order", " " & TeamOrder)
         Next MonPilote
         myFile = Nothing
-        MsgBox("Opération terminé.", 48)
+        MsgBox("Opération terminé.", MsgBoxStyle.Exclamation)
     End Sub
 End Class
