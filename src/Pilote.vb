@@ -55,8 +55,8 @@ Public Class Pilote
     ''' </summary>
     Private Function GetTexte(ByVal sTexte) As String
         Dim sTableau As Array
-        sTexte = Replace(sTexte, Chr(13), " ")
+        sTexte = Replace(sTexte, vbCr, " ")
         sTableau = Split(sTexte, ";")
-        GetTexte = Trim((sTableau(LBound(sTableau))))
+        GetTexte = Trim(sTableau(LBound(sTableau)))
     End Function
 End Class

@@ -26,7 +26,6 @@ Public Class frm_team
         Dim Temps As Long
         Dim MonPilote As Pilote
         Dim i As Long
-        Dim lTemps As Long
         Dim MonEcurie As Long
         Call ClearList()
         ' Skips Minute * Second draws so each click starts at a different point in the sequence.
@@ -62,7 +61,6 @@ Public Class frm_team
             End Select
         Next MonPilote
         Refresh()
-        Exit Sub
     End Sub
     Private Sub ClearList()
         Me.lst_brabham.Items.Clear()
@@ -77,12 +75,12 @@ Public Class frm_team
     Private Function RandomizeEcurie() As Long
         Dim Ecurie As Long
         ' NextDouble is below 1, so the result is always 0 to 6.
-        Ecurie = Int((objRandom.NextDouble * 7))
+        Ecurie = Int(objRandom.NextDouble * 7)
         ' Redraws while the value equals the previous team, so two drivers in a row never share a
         ' team. p_lastEcurie carries over between clicks, and its start value of -1 lets the first
         ' draw pass.
         While p_lastEcurie = Ecurie
-            Ecurie = Int((objRandom.NextDouble * 7))
+            Ecurie = Int(objRandom.NextDouble * 7)
         End While
         p_lastEcurie = Ecurie
         Return Ecurie
