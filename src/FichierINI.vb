@@ -17,12 +17,9 @@ Public Class FichierINI
 
 #Region "initialisation"
     Public Sub New(ByVal PathFichierINI As String)
-        Dim FichierExiste As Boolean = False
-
         p_CheminFichierINI = PathFichierINI
-        FichierExiste = System.IO.File.Exists(p_CheminFichierINI)
 
-        If FichierExiste = False Then
+        If Not System.IO.File.Exists(p_CheminFichierINI) Then
             MsgBox("Le fichier " & p_CheminFichierINI & " n'existe pas.", MsgBoxStyle.Critical)
         Else
             ' The read buffer and default are set only when the file exists. A key missing from

@@ -26,7 +26,6 @@ Public Class frm_team
         Dim Temps As Long
         Dim MonPilote As Pilote
         Dim i As Long
-        Dim MonEcurie As Long
         Call ClearList()
         ' Skips Minute * Second draws so each click starts at a different point in the sequence.
         ' At 12:34:56 that is 34 * 56 = 1904 draws, and none at minute or second zero.
@@ -40,9 +39,8 @@ Public Class frm_team
             MonPilote.Ecurie = RandomizeEcurie()
         Next MonPilote
         For Each MonPilote In mdl_variable.TableauPilote
-            MonEcurie = MonPilote.Ecurie
             ' Team numbers 0 to 6 map to the seven lists, and any other value is not shown.
-            Select Case MonEcurie
+            Select Case MonPilote.Ecurie
                 Case 0
                     Me.lst_brabham.Items.Add(MonPilote.NomFamille)
                 Case 1
@@ -114,7 +112,6 @@ Public Class frm_team
     Private Sub frm_team_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim MonPilote As Pilote
         Dim i As Long
-        Dim MonEcurie As Long
         ' Shows the window before the roster is read.
         Me.Show()
         Me.Refresh()
@@ -132,8 +129,7 @@ Public Class frm_team
         TableauPilote.Capacity = 19
 
         For Each MonPilote In TableauPilote
-            MonEcurie = MonPilote.Ecurie
-            Select Case MonEcurie
+            Select Case MonPilote.Ecurie
                 Case 0
                     Me.lst_brabham.Items.Add(MonPilote.NomFamille)
                 Case 1
